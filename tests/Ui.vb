@@ -111,3 +111,52 @@ Module Ui
         WaitFor(Function() bar.ListBox1.Visible AndAlso Not bar.Timer1.Enabled)
     End Sub
 End Module
+
+''' <summary>The desktop's opener and the download server, as this machine has them for tests.</summary>
+Module Host
+    ''' <summary>Puts an xdg-open first on PATH that only writes down what it is asked to open, and returns that log.</summary>
+    Function FakeOpener() As String
+        Dim folder As String = NewFolder()
+        Dim log As String = IO.Path.Combine(folder, "opened")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & log & "'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x """ & IO.Path.Combine(folder, "xdg-open") & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return log
+    End Function
+
+    ''' <summary>Waits for the opener to have been asked for the given target.</summary>
+    Sub WaitOpened(ByVal log As String, ByVal target As String)
+        WaitFor(Function() IO.File.Exists(log) AndAlso IO.File.ReadAllLines(log).Contains(target))
+    End Sub
+
+    Private served As String
+
+    ''' <summary>
+    ''' The folder that stubs/downloads.py serves as http://downloads.example/, started once and
+    ''' reached through http_proxy, as the README starts the programs.
+    ''' </summary>
+    Function Downloads() As String
+        If served Is Nothing Then
+            served = NewFolder()
+            IO.Directory.CreateDirectory(IO.Path.Combine(served, "Needle"))
+            Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            listener.Start()
+            Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+            listener.Stop()
+            Dim server As Diagnostics.Process = Diagnostics.Process.Start("python3", String.Format("""{0}"" ""{1}"" {2}", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "downloads.py"), served, port))
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() server.Kill()
+            Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port)
+            Dim deadline As Date = Now.AddSeconds(10)
+            Do
+                Try
+                    Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
+                    End Using
+                    Exit Do
+                Catch When Now < deadline
+                    Thread.Sleep(100)
+                End Try
+            Loop
+        End If
+        Return IO.Path.Combine(served, "Needle")
+    End Function
+End Module

@@ -94,14 +94,14 @@ Module Ui
         Return folder
     End Function
 
-    ''' <summary>Starts Needle with a folder set, so that its index is built at start, and waits for the search box.</summary>
+    ''' <summary>Starts Needle with a folder set, so that its index is built at start, and waits for the docked search box.</summary>
     Function StartOn(ByVal folder As String) As Needle.SearchForm
         Needle.My.Settings.Folder = folder
         Needle.My.Settings.DelayStart = False
         Needle.My.Settings.lastUpd8 = Now.DayOfYear
         Dim bar As Needle.SearchForm = Needle.My.MyProject.Forms.SearchForm
         bar.Show()
-        WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled AndAlso bar.TextBox1.Enabled AndAlso Needle.My.Settings.lastCacheUpd8 = Now.DayOfYear)
+        WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled AndAlso bar.TextBox1.Enabled AndAlso Needle.My.Settings.lastCacheUpd8 = Now.DayOfYear AndAlso Not bar.Timer3.Enabled)
         Return bar
     End Function
 

@@ -68,6 +68,7 @@ Public Class UpdateTests
         Try
             Assert.True(upd8.WaitForExit(60000))
             Assert.Equal(IO.File.ReadAllBytes(served), IO.File.ReadAllBytes(IO.Path.Combine(folder, "Needle.exe")))
+            Threading.Thread.Sleep(5000)
             Dim started As Diagnostics.Process = Diagnostics.Process.Start("pgrep", "-f """ & folder & ".Needle.exe""")
             started.WaitForExit()
             Assert.Equal(0, started.ExitCode)

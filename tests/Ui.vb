@@ -11,9 +11,8 @@ Module Ui
     ' Mono's WindowsFormsSynchronizationContext posts to the first thread that made one, so every
     ' test runs on this one UI thread.
     Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
-    Private ReadOnly UiThread As Thread = StartUiThread()
 
-    Private Function StartUiThread() As Thread
+    Sub New()
         Dim thread As New Thread(Sub()
                                      SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
                                      For Each job As Action In Work.GetConsumingEnumerable()
@@ -22,8 +21,7 @@ Module Ui
                                  End Sub) With {.IsBackground = True}
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
-        Return thread
-    End Function
+    End Sub
 
     ''' <summary>Runs a test on the UI thread with default settings and no index.db, then drops its forms.</summary>
     Sub Run(ByVal body As Action)

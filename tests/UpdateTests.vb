@@ -1,5 +1,5 @@
 Public Class UpdateTests
-    Private Shared ReadOnly Needle_Version As String = GetType(Needle.SearchForm).Assembly.GetName().Version.ToString()
+    Private Shared ReadOnly NeedleVersion As String = GetType(Needle.SearchForm).Assembly.GetName().Version.ToString()
 
     <Fact>
     Public Sub TheCheckOffersToInstallOnlyANewerServedVersionAndShowsAFailure()
@@ -8,7 +8,7 @@ Public Class UpdateTests
                 Dim bar As Needle.SearchForm = StartOn(NewFolder("a.txt"))
                 bar.AboutToolStripMenuItem.PerformClick()
                 Dim about As Needle.AboutBox1 = Needle.My.MyProject.Forms.AboutBox1
-                IO.File.WriteAllText(versionFile, Needle_Version & vbLf)
+                IO.File.WriteAllText(versionFile, NeedleVersion & vbLf)
                 about.Button3.PerformClick()
                 Assert.Equal("Needle is up to date.", about.Label2.Text)
                 Assert.Equal("&Update", about.Button1.Text)

@@ -94,18 +94,18 @@ Public Class SearchFormTests
                 bar.ChangeDirectoryToolStripMenuItem.PerformClick()
                 WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled)
                 Assert.Equal(other, Needle.My.Settings.Folder)
-                Assert.Equal(IO.Path.Combine(other, "b.txt") & ",", IO.File.ReadAllText(IndexFile))
+                Assert.Equal("""" & IO.Path.Combine(other, "b.txt") & """,", IO.File.ReadAllText(IndexFile))
                 IO.File.WriteAllText(IO.Path.Combine(other, "c.txt"), "")
                 bar.RefreshToolStripMenuItem.PerformClick()
                 WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled)
-                Assert.Contains(IO.Path.Combine(other, "c.txt") & ",", IO.File.ReadAllText(IndexFile))
+                Assert.Contains("""" & IO.Path.Combine(other, "c.txt") & """,", IO.File.ReadAllText(IndexFile))
             End Sub)
     End Sub
 
     <Fact>
     Public Sub LaterStartsReadTheIndexBuiltTodayAndRebuildItOnANewDay()
         Run(Sub()
-                Dim folder As String = NewFolder("a.txt")
+                Dim folder As String = NewFolder("a.txt", "x,y.txt")
                 StartOn(folder).Close()
                 IO.File.WriteAllText(IO.Path.Combine(folder, "late.txt"), "")
                 Dim bar As Needle.SearchForm = Needle.My.MyProject.Forms.SearchForm
@@ -113,6 +113,9 @@ Public Class SearchFormTests
                 WaitFor(Function() bar.Label1.Text = "Needle" AndAlso bar.TextBox1.Enabled)
                 Search(bar, "late")
                 Assert.Equal("0 Results", bar.Label1.Text)
+                Search(bar, "x,y")
+                Assert.Equal(IO.Path.Combine(folder, "x,y.txt"), bar.ListBox1.Items(0))
+                Assert.Equal("1 Results", bar.Label1.Text)
                 bar.Close()
                 Needle.My.Settings.lastCacheUpd8 = Now.DayOfYear - 1
                 Search(StartOn(folder), "late")

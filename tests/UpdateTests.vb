@@ -56,6 +56,20 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
+    Public Sub Upd8ShowsAFailedDownloadOrAMissingNeedleAndCloses()
+        Run(Sub()
+                IO.File.Delete(IO.Path.Combine(Downloads(), "Needle.exe"))
+                For Each folder As String In {NewFolder("Needle.exe"), NewFolder()}
+                    Dim updater As New Upd8.Form1()
+                    updater.Show()
+                    GetType(Upd8.Form1).GetField("dir", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(updater, folder)
+                    Answer(DialogResult.OK)
+                    WaitFor(Function() updater.IsDisposed)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Upd8ReplacesNeedleWithTheServedOneAndStartsIt()
         Dim served As String = IO.Path.Combine(Downloads(), "Needle.exe")
         Dim bin As String = AppDomain.CurrentDomain.BaseDirectory

@@ -15,7 +15,7 @@ Public Class WelcomeTests
                 Assert.Equal("<--Type here to search", bar.Label1.Text)
                 WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled)
                 Assert.Equal(folder, Needle.My.Settings.Folder)
-                Assert.Contains(IO.Path.Combine(folder, "sub", "b.txt") & ",", IO.File.ReadAllText(IndexFile))
+                Assert.Contains("""" & IO.Path.Combine(folder, "sub", "b.txt") & """,", IO.File.ReadAllText(IndexFile))
             End Sub)
     End Sub
 

@@ -108,7 +108,7 @@ Public Class SearchForm
             TextBox1.Items.Add(TextBox1.Text)
             TextBox1.Text = ""
         ElseIf ListBox1.SelectedItem = "Go to this address" Then
-            If Not TextBox1.Text.StartsWith("http://") Then
+            If Not TextBox1.Text.StartsWith("http://") And Not TextBox1.Text.StartsWith("https://") Then
                 Process.Start("http://" & TextBox1.Text)
             Else
                 Process.Start(TextBox1.Text)
@@ -249,8 +249,8 @@ Public Class SearchForm
         Dim theReader As Microsoft.VisualBasic.FileIO.TextFieldParser
         theReader = My.Computer.FileSystem.OpenTextFieldParser(indexFile)
 
-        ' index.db is a single line of comma-separated paths with a trailing comma, and ReadFields
-        ' returns that whole line as the index array.
+        ' index.db is a single line of quoted, comma-separated paths with a trailing comma, and
+        ' ReadFields returns that whole line as the index array.
         theReader.SetDelimiters(",")
 
         index = theReader.ReadFields
@@ -263,6 +263,8 @@ Public Class SearchForm
         PictureBox3.Image = My.Resources.aptana
         PictureBox3.SizeMode = PictureBoxSizeMode.Zoom
         Refresh()
+        ' index.db could not be read (missing or empty), so it is built again.
+        If index Is Nothing Then RefreshToolStripMenuItem.PerformClick()
     End Sub
     Private Sub ChangeDirectoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeDirectoryToolStripMenuItem.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -291,9 +293,9 @@ Public Class SearchForm
     End Sub
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
-            ' If GetFiles throws, the old index.db is left in place, because the delete comes
+            ' If the scan throws, the old index.db is left in place, because the delete comes
             ' after it.
-            index = My.Computer.FileSystem.GetFiles(folder, Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories)
+            index = GetReadableFiles(folder)
             Try
                 My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\index.db")
             Catch
@@ -302,14 +304,27 @@ Public Class SearchForm
             ' searching is re-enabled while the file is still being saved.
             BackgroundWorker1.ReportProgress(0)
             For Each x As String In index
-                ' Appends one path and a comma per call, so the file stays one line, matching the
-                ' reader in BackgroundWorker2_DoWork.
-                My.Computer.FileSystem.WriteAllText(My.Application.Info.DirectoryPath & "\index.db", x & ",", True)
+                ' Appends one quoted path and a comma per call, so the file stays one line and a
+                ' comma in a name stays in its path, matching the reader in BackgroundWorker2_DoWork.
+                My.Computer.FileSystem.WriteAllText(My.Application.Info.DirectoryPath & "\index.db", """" & x.Replace("""", """""") & """,", True)
             Next
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Indexing error:")
+            ' Tells RunWorkerCompleted that the index was not built.
+            e.Cancel = True
         End Try
     End Sub
+    ' The files of dir and its subfolders, leaving out the subfolders that can't be read.
+    Private Function GetReadableFiles(ByVal dir As String) As List(Of String)
+        Dim files As New List(Of String)(My.Computer.FileSystem.GetFiles(dir))
+        For Each subDir As String In My.Computer.FileSystem.GetDirectories(dir)
+            Try
+                files.AddRange(GetReadableFiles(subDir))
+            Catch ex As UnauthorizedAccessException
+            End Try
+        Next
+        Return files
+    End Function
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
         TextBox1.Enabled = True
         Label1.Text = "Needle"
@@ -330,9 +345,11 @@ Public Class SearchForm
         PictureBox3.Image = My.Resources.aptana
         PictureBox3.SizeMode = PictureBoxSizeMode.Zoom
         Refresh()
-        ' This runs every time the worker ends, because DoWork catches its own exceptions.
-        My.Settings.lastCacheUpd8 = Now.DayOfYear
-        My.Settings.Save()
+        ' An index that failed to build is not marked as built today, so the next launch builds it.
+        If Not e.Cancelled Then
+            My.Settings.lastCacheUpd8 = Now.DayOfYear
+            My.Settings.Save()
+        End If
     End Sub
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The first close after a first run turns tool tips off for later launches.
@@ -387,7 +404,7 @@ Public Class SearchForm
         Label1.Text = Label1.Tag
     End Sub
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
-        PictureBox3.ContextMenuStrip.Show(PictureBox3.Location)
+        PictureBox3.ContextMenuStrip.Show(PointToScreen(PictureBox3.Location))
     End Sub
     Private Sub PictureBox3_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseEnter
         Label1.Tag = Label1.Text

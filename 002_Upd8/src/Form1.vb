@@ -51,7 +51,13 @@ Public Class Form1
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.Text = "Starting new version"
-        Process.Start(dir & "\Needle.exe")
+        ' A failed download, or a Needle.exe that isn't there, is shown before Upd8 closes.
+        Try
+            If e.Error IsNot Nothing Then Throw e.Error
+            Process.Start(dir & "\Needle.exe")
+        Catch ex As Exception
+            MsgBox(ex.Message, 48, "Attention!")
+        End Try
         Me.Close()
     End Sub
 

@@ -48,8 +48,7 @@ Public Class SearchForm
             My.Application.Log.WriteException(ex)
         End Try
         ' These two entries are always added last, even when the search above threw (for example,
-        ' before the index is loaded). ListBox1_SelectedIndexChanged recognises them by their
-        ' text.
+        ' before the index is loaded). ListBox1_DoubleClick recognises them by their text.
         ListBox1.Items.Add("Search online")
         ListBox1.Items.Add("Go to this address")
         SetBounds(0, 0, Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height)
@@ -79,19 +78,18 @@ Public Class SearchForm
                 AboutBox1.Button1.PerformClick()
             ElseIf ListBox1.Items.Count > 0 Then
                 ListBox1.SelectedIndex = 0
-                ListBox1_SelectedIndexChanged(ListBox1, EventArgs.Empty)
+                ListBox1_DoubleClick(ListBox1, EventArgs.Empty)
             Else
                 ListBox1.Items.Add("Search online")
                 ListBox1.SelectedIndex = 0
-                ListBox1_SelectedIndexChanged(ListBox1, EventArgs.Empty)
+                ListBox1_DoubleClick(ListBox1, EventArgs.Empty)
             End If
         End If
     End Sub
     ''' <summary>
-    ''' This handles DoubleClick despite its name, and is also called directly when Enter is
-    ''' pressed.
+    ''' Also called directly when Enter is pressed.
     ''' </summary>
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
+    Private Sub ListBox1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
         If My.Computer.Keyboard.ShiftKeyDown Then
             Try
                 Process.Start(My.Computer.FileSystem.GetParentPath(ListBox1.SelectedItem))
@@ -134,7 +132,7 @@ Public Class SearchForm
         ' Selecting the text lets the next keystrokes replace it.
         TextBox1.SelectAll()
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SearchForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The bar starts below the screen, and Timer3 slides it up 1 px per tick until it is
         ' docked 32 px above the bottom. Example: from Height + 30 to Height - 32 is 62 steps.
         SetBounds(0, Screen.PrimaryScreen.WorkingArea.Height + 30, Screen.PrimaryScreen.WorkingArea.Width, 32) 'puts Needle offscreen
@@ -351,7 +349,7 @@ Public Class SearchForm
             My.Settings.Save()
         End If
     End Sub
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub SearchForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The first close after a first run turns tool tips off for later launches.
         If My.Settings.isFirstRun = True Then
             My.Settings.isFirstRun = False

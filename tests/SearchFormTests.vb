@@ -12,7 +12,7 @@ Public Class SearchFormTests
                 Assert.Equal({IO.Path.Combine(folder, "Alpha.txt"), IO.Path.Combine(folder, "sub", "beta.TXT")}, items.Take(2).OrderBy(Function(path) path))
                 Assert.Equal({"Search online", "Go to this address"}, items.Skip(2))
                 Assert.Equal(Screen.PrimaryScreen.WorkingArea.Height, bar.Height)
-                bar.TextBox1.Text = ""
+                bar.ComboBox1.Text = ""
                 Assert.False(bar.ListBox1.Visible)
                 Assert.Equal(32, bar.Height)
             End Sub)
@@ -40,10 +40,10 @@ Public Class SearchFormTests
                 Dim folder As String = NewFolder("a.txt", "sub/b.txt")
                 Dim bar As Needle.SearchForm = StartOn(folder)
                 Search(bar, "b.txt")
-                Raise(bar.TextBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Raise(bar.ComboBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                 WaitOpened(opened, IO.Path.Combine(folder, "sub", "b.txt"))
-                Assert.Equal("", bar.TextBox1.Text)
-                Assert.Contains("b.txt", bar.TextBox1.Items.Cast(Of String))
+                Assert.Equal("", bar.ComboBox1.Text)
+                Assert.Contains("b.txt", bar.ComboBox1.Items.Cast(Of String))
                 Search(bar, "a.txt")
                 IO.File.Delete(IO.Path.Combine(folder, "a.txt"))
                 bar.ListBox1.SelectedIndex = 0
@@ -75,8 +75,8 @@ Public Class SearchFormTests
                 Dim bar As Needle.SearchForm = StartOn(NewFolder("a.txt"))
                 For Each command As String In {"!About", "!Refresh", "!Exit"}
                     WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled)
-                    bar.TextBox1.Text = command
-                    Raise(bar.TextBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                    bar.ComboBox1.Text = command
+                    Raise(bar.ComboBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     If command = "!About" Then Assert.True(Needle.My.MyProject.Forms.AboutBox1.Visible)
                     If command = "!Refresh" Then Assert.False(bar.RefreshToolStripMenuItem.Enabled)
                 Next
@@ -110,7 +110,7 @@ Public Class SearchFormTests
                 IO.File.WriteAllText(IO.Path.Combine(folder, "late.txt"), "")
                 Dim bar As Needle.SearchForm = Needle.My.MyProject.Forms.SearchForm
                 bar.Show()
-                WaitFor(Function() bar.Label1.Text = "Needle" AndAlso bar.TextBox1.Enabled)
+                WaitFor(Function() bar.Label1.Text = "Needle" AndAlso bar.ComboBox1.Enabled)
                 Search(bar, "late")
                 Assert.Equal("0 Results", bar.Label1.Text)
                 Search(bar, "x,y")
@@ -167,7 +167,7 @@ Public Class SearchFormTests
                 Assert.Equal("Clear", bar.Label1.Text)
                 Raise(bar.PictureBox1, "OnClick")
                 Raise(bar.PictureBox1, "OnMouseLeave")
-                Assert.Equal("", bar.TextBox1.Text)
+                Assert.Equal("", bar.ComboBox1.Text)
                 Assert.Equal("Needle", bar.Label1.Text)
                 Raise(bar.PictureBox2, "OnMouseEnter")
                 Assert.Equal("Name-only search", bar.Label1.Text)

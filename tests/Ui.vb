@@ -99,13 +99,13 @@ Module Ui
         Needle.My.Settings.lastUpd8 = Now.DayOfYear
         Dim bar As Needle.SearchForm = Needle.My.MyProject.Forms.SearchForm
         bar.Show()
-        WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled AndAlso bar.TextBox1.Enabled AndAlso Needle.My.Settings.lastCacheUpd8 = Now.DayOfYear AndAlso Not bar.Timer3.Enabled)
+        WaitFor(Function() bar.RefreshToolStripMenuItem.Enabled AndAlso bar.ComboBox1.Enabled AndAlso Needle.My.Settings.lastCacheUpd8 = Now.DayOfYear AndAlso Not bar.Timer3.Enabled)
         Return bar
     End Function
 
     ''' <summary>Types a query and waits for the search that follows the pause.</summary>
     Sub Search(ByVal bar As Needle.SearchForm, ByVal query As String)
-        bar.TextBox1.Text = query
+        bar.ComboBox1.Text = query
         WaitFor(Function() bar.ListBox1.Visible AndAlso Not bar.Timer1.Enabled)
     End Sub
 End Module

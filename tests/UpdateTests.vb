@@ -31,7 +31,7 @@ Public Class UpdateTests
                 Dim bar As Needle.SearchForm = Needle.My.MyProject.Forms.SearchForm
                 Answer(DialogResult.No)
                 bar.Show()
-                WaitFor(Function() Needle.My.Settings.lastUpd8 = Now.DayOfYear AndAlso bar.RefreshToolStripMenuItem.Enabled AndAlso bar.TextBox1.Enabled)
+                WaitFor(Function() Needle.My.Settings.lastUpd8 = Now.DayOfYear AndAlso bar.RefreshToolStripMenuItem.Enabled AndAlso bar.ComboBox1.Enabled)
                 Dim about As Needle.AboutBox1 = Needle.My.MyProject.Forms.AboutBox1
                 Assert.Equal("&Install", about.Button1.Text)
                 Assert.True(about.ShowInTaskbar)

@@ -4,8 +4,8 @@ Public Class SearchForm
     Dim index
     Dim folder
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        If TextBox1.Text.Length > 0 Then
+    Private Sub ComboBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.TextChanged
+        If ComboBox1.Text.Length > 0 Then
             ' Turning the timer off and on restarts its 500 ms interval, so a search runs only
             ' after typing pauses.
             Timer1.Enabled = False
@@ -31,13 +31,13 @@ Public Class SearchForm
             If SearchFilenamesOnlyToolStripMenuItem.Checked = True Then
                 For Each a As String In index
                     ' Name-only matching is case-sensitive; full-path matching below is not.
-                    If My.Computer.FileSystem.GetName(a).Contains(TextBox1.Text) Then
+                    If My.Computer.FileSystem.GetName(a).Contains(ComboBox1.Text) Then
                         ListBox1.Items.Add(a)
                     End If
                 Next
             Else
                 For Each b As String In index
-                    If b.ToLower.Contains(TextBox1.Text.ToLower) Then
+                    If b.ToLower.Contains(ComboBox1.Text.ToLower) Then
                         ListBox1.Items.Add(b)
                     End If
                 Next
@@ -60,20 +60,20 @@ Public Class SearchForm
         ListBox1.Visible = True
         UseWaitCursor = False
     End Sub
-    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
+    Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboBox1.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Commands must match exactly, including case.
-            If TextBox1.Text = "!Exit" Then
+            If ComboBox1.Text = "!Exit" Then
                 ExitToolStripMenuItem.PerformClick()
-            ElseIf TextBox1.Text = "!Refresh" Then
+            ElseIf ComboBox1.Text = "!Refresh" Then
                 RefreshToolStripMenuItem.PerformClick()
-            ElseIf TextBox1.Text = "!Change" Then
+            ElseIf ComboBox1.Text = "!Change" Then
                 ChangeDirectoryToolStripMenuItem.PerformClick()
-            ElseIf TextBox1.Text = "!About" Then
+            ElseIf ComboBox1.Text = "!About" Then
                 AboutToolStripMenuItem.PerformClick()
-            ElseIf TextBox1.Text = "!Settings" Then
+            ElseIf ComboBox1.Text = "!Settings" Then
                 AboutToolStripMenuItem.PerformClick()
-            ElseIf TextBox1.Text = "!Update" Then
+            ElseIf ComboBox1.Text = "!Update" Then
                 AboutToolStripMenuItem.PerformClick()
                 AboutBox1.Button1.PerformClick()
             ElseIf ListBox1.Items.Count > 0 Then
@@ -95,29 +95,29 @@ Public Class SearchForm
                 Process.Start(My.Computer.FileSystem.GetParentPath(ListBox1.SelectedItem))
                 ' Each successful open adds the query to the combo box items, which feed its
                 ' autocomplete.
-                TextBox1.Items.Add(TextBox1.Text)
+                ComboBox1.Items.Add(ComboBox1.Text)
                 ' Clearing the text raises TextChanged, which collapses the bar back to 32 px.
-                TextBox1.Text = ""
+                ComboBox1.Text = ""
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
         ElseIf ListBox1.SelectedItem = "Search online" Then
-            Process.Start("http://duckduckgo.com/?q=" & Uri.EscapeDataString(TextBox1.Text))
-            TextBox1.Items.Add(TextBox1.Text)
-            TextBox1.Text = ""
+            Process.Start("http://duckduckgo.com/?q=" & Uri.EscapeDataString(ComboBox1.Text))
+            ComboBox1.Items.Add(ComboBox1.Text)
+            ComboBox1.Text = ""
         ElseIf ListBox1.SelectedItem = "Go to this address" Then
-            If Not TextBox1.Text.StartsWith("http://") And Not TextBox1.Text.StartsWith("https://") Then
-                Process.Start("http://" & TextBox1.Text)
+            If Not ComboBox1.Text.StartsWith("http://") And Not ComboBox1.Text.StartsWith("https://") Then
+                Process.Start("http://" & ComboBox1.Text)
             Else
-                Process.Start(TextBox1.Text)
+                Process.Start(ComboBox1.Text)
             End If
-            TextBox1.Items.Add(TextBox1.Text)
-            TextBox1.Text = ""
+            ComboBox1.Items.Add(ComboBox1.Text)
+            ComboBox1.Text = ""
         Else
             Try
                 Process.Start(ListBox1.SelectedItem)
-                TextBox1.Items.Add(TextBox1.Text)
-                TextBox1.Text = ""
+                ComboBox1.Items.Add(ComboBox1.Text)
+                ComboBox1.Text = ""
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 ' If the file cannot be opened, its folder is tried instead; a second failure
@@ -130,7 +130,7 @@ Public Class SearchForm
             End Try
         End If
         ' Selecting the text lets the next keystrokes replace it.
-        TextBox1.SelectAll()
+        ComboBox1.SelectAll()
     End Sub
     Private Sub SearchForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The bar starts below the screen, and Timer3 slides it up 1 px per tick until it is
@@ -149,7 +149,7 @@ Public Class SearchForm
             End If
         Else
             WindowState = FormWindowState.Normal
-            TextBox1.Enabled = True
+            ComboBox1.Enabled = True
             Label1.Text = "Welcome to Needle!"
             Welcome.Show()
             PictureBox3.Image = My.Resources.loading13
@@ -187,7 +187,7 @@ Public Class SearchForm
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         ' Timer2 is a one-shot startup step.
         Timer2.Enabled = False
-        TextBox1.Text = ""
+        ComboBox1.Text = ""
         Label1.Text = "Checking for update"
         ' lastUpd8 holds a day of the year. The check runs when more than 4 days have passed, or
         ' when the stored day is later than today, which happens after the year wraps. Example:
@@ -222,7 +222,7 @@ Public Class SearchForm
         If My.Settings.lastCacheUpd8 <> Now.DayOfYear Then
             Label1.Text = "Creating index..."
             WindowState = FormWindowState.Normal
-            TextBox1.Enabled = True
+            ComboBox1.Enabled = True
             PictureBox3.Image = My.Resources.aptana
             PictureBox3.SizeMode = PictureBoxSizeMode.Zoom
             Refresh()
@@ -233,7 +233,7 @@ Public Class SearchForm
             End If
         Else
             Label1.Text = "Reading index..."
-            TextBox1.Enabled = False
+            ComboBox1.Enabled = False
             ' Search stays disabled until the read completes, since index is replaced on the
             ' worker thread.
             BackgroundWorker2.RunWorkerAsync()
@@ -256,7 +256,7 @@ Public Class SearchForm
     End Sub
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         WindowState = FormWindowState.Normal
-        TextBox1.Enabled = True
+        ComboBox1.Enabled = True
         Label1.Text = "Needle"
         PictureBox3.Image = My.Resources.aptana
         PictureBox3.SizeMode = PictureBoxSizeMode.Zoom
@@ -272,7 +272,7 @@ Public Class SearchForm
             BackgroundWorker1.RunWorkerAsync()
             RefreshToolStripMenuItem.Enabled = False
             ChangeDirectoryToolStripMenuItem.Enabled = False
-            TextBox1.Enabled = False
+            ComboBox1.Enabled = False
             Label1.Text = "Creating index..."
             PictureBox3.Image = My.Resources.loading13
             PictureBox3.SizeMode = PictureBoxSizeMode.CenterImage
@@ -283,7 +283,7 @@ Public Class SearchForm
         BackgroundWorker1.RunWorkerAsync()
         RefreshToolStripMenuItem.Enabled = False
         ChangeDirectoryToolStripMenuItem.Enabled = False
-        TextBox1.Enabled = False
+        ComboBox1.Enabled = False
         Label1.Text = "Creating index..."
         PictureBox3.Image = My.Resources.loading13
         PictureBox3.SizeMode = PictureBoxSizeMode.CenterImage
@@ -324,7 +324,7 @@ Public Class SearchForm
         Return files
     End Function
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
-        TextBox1.Enabled = True
+        ComboBox1.Enabled = True
         Label1.Text = "Needle"
         Welcome.Button2.Visible = True
         If My.Settings.isFirstRun Then
@@ -375,13 +375,13 @@ Public Class SearchForm
         ' Makes MouseLeave restore "Needle" instead of the text saved on hover, such as an old
         ' result count.
         Label1.Tag = "Needle"
-        TextBox1.Text = ""
+        ComboBox1.Text = ""
     End Sub
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
         SearchFilenamesOnlyToolStripMenuItem.PerformClick()
     End Sub
     Private Sub SearchFilenamesOnlyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchFilenamesOnlyToolStripMenuItem.Click
-        If TextBox1.Text.Length > 0 Then
+        If ComboBox1.Text.Length > 0 Then
             ' Reruns the current query in the newly chosen mode after the usual delay.
             Timer1.Enabled = True
         End If

@@ -197,7 +197,6 @@ Public Class SearchForm
             ' next interval.
             My.Settings.lastUpd8 = Now.DayOfYear
             My.Settings.Save()
-            Dim mb As MsgBoxResult
             AboutBox1.WindowState = FormWindowState.Minimized
             AboutBox1.ShowInTaskbar = False
             AboutBox1.Show()
@@ -206,8 +205,7 @@ Public Class SearchForm
             ' clicked.
             If AboutBox1.Button1.Text = "&Install" Then
                 AboutBox1.ShowInTaskbar = True
-                mb = MsgBox("A new version is available!" & Chr(13) & Chr(10) & "Do you want to update now?" & Chr(13) & Chr(10) & "(You can do this at any time later from the About/Settings dialog.)", MsgBoxStyle.YesNo, "Needle")
-                If mb = MsgBoxResult.Yes Then
+                If MsgBox("A new version is available!" & vbCrLf & "Do you want to update now?" & vbCrLf & "(You can do this at any time later from the About/Settings dialog.)", MsgBoxStyle.YesNo, "Needle") = MsgBoxResult.Yes Then
                     AboutBox1.WindowState = FormWindowState.Normal
                     AboutBox1.Button1.PerformClick()
                 End If

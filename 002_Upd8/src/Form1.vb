@@ -11,9 +11,7 @@ Public Class Form1
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         If My.Computer.FileSystem.FileExists(dir & "\qSearch.exe") Then
             Try
-                If MsgBox("Please uninstall qSearch manually, then click Ok.", 48, "Attention!") = MsgBoxResult.Ok Then
-                    
-                End If
+                MsgBox("Please uninstall qSearch manually, then click Ok.", MsgBoxStyle.Exclamation, "Attention!")
                 My.Computer.Network.DownloadFile("http://downloads.example/Needle/Needle.msi", _
                                                  My.Computer.FileSystem.SpecialDirectories.Temp & "\Needle.msi")
                 System.Diagnostics.Process.Start(My.Computer.FileSystem.SpecialDirectories.Temp & "\Needle.msi")
@@ -56,7 +54,7 @@ Public Class Form1
             If e.Error IsNot Nothing Then Throw e.Error
             Process.Start(dir & "\Needle.exe")
         Catch ex As Exception
-            MsgBox(ex.Message, 48, "Attention!")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Attention!")
         End Try
         Me.Close()
     End Sub
